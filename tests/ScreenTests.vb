@@ -106,16 +106,37 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub AdvancedOptions_F2StepsTheGainAndF3TheDecodeLevel()
-        Dim main As frm00LaserScanMain = OpenMain()
+    Public Sub ScanBarcode_OnALinearModel22_HasNoScanWidthNorAdvancedOptions()
+        Dim main As frm00LaserScanMain = OpenMain(moduleType:=2, model:=22)
+        Dim form As frm10LaserScanNormal = Open(main.bc01ScanBarcode, Function() frmLaserScanNormal)
+        Assert.False(Run(Function() form.btnF3.Enabled OrElse form.btnF4.Enabled OrElse form.Label1.Visible))
+        Dim advanced As frm11LaserScanNormalAdvance = frmLaserScanNormalAdvance
+        Dim angle As Integer
+        Key(form, 3)
+        OBRGetSwingAngle(angle)
+        Assert.Equal(0, angle)
+        Post(Sub() Key(form, 4))
+        Settle()
+        Assert.Same(advanced, frmLaserScanNormalAdvance)
+    End Sub
+
+    ''' <summary>
+    ''' Opens Advanced Options from Scan Barcode's F4, and returns the control that takes its keys.
+    ''' </summary>
+    Private Function OpenAdvanced(ByVal main As frm00LaserScanMain) As Control
         Dim scan As frm10LaserScanNormal = Open(main.bc01ScanBarcode, Function() frmLaserScanNormal)
         Dim before As frm11LaserScanNormalAdvance = frmLaserScanNormalAdvance
         Post(Sub() scan.btnF4.PerformClick())
         WaitFor(Function() frmLaserScanNormalAdvance IsNot before AndAlso frmLaserScanNormalAdvance.Visible)
-        Dim form As frm11LaserScanNormalAdvance = frmLaserScanNormalAdvance
-        ' The screen takes keys through its focused control.
-        Dim focused As Control = Run(Function() form.ActiveControl)
+        Dim focused As Control = Run(Function() frmLaserScanNormalAdvance.ActiveControl)
         Assert.NotNull(focused)
+        Return focused
+    End Function
+
+    <Fact>
+    Public Sub AdvancedOptions_F2StepsTheGainAndF3TheDecodeLevel()
+        Dim focused As Control = OpenAdvanced(OpenMain())
+        Dim form As frm11LaserScanNormalAdvance = frmLaserScanNormalAdvance
         Dim gainButtons As RadioButton() = {form.rbGainMode_0, form.rbGainMode_1, form.rbGainMode_2, form.rbGainMode_3, form.rbGainMode_Auto}
         Dim value As Integer
         OBRSetGainControl(128)
@@ -133,6 +154,22 @@ Public Class ScreenTests
             Assert.Equal(expected, value)
         Next
         Assert.True(Run(Function() form.rbDecodeLevel_STD.Checked))
+    End Sub
+
+    <Fact>
+    Public Sub AdvancedOptions_OnALinearModule_SkipsSteadyAndLeavesTheGain()
+        Dim focused As Control = OpenAdvanced(OpenMain(moduleType:=2))
+        Assert.False(Run(Function() frmLaserScanNormalAdvance.rbDecodeLevel_STEADY.Visible))
+        Dim gain, level As Integer
+        OBRSetGainControl(1)
+        Key(focused, 2)
+        OBRGetGainControl(gain)
+        Assert.Equal(1, gain)
+        OBRSetDecodeLevel(0)
+        Key(focused, 3)
+        Key(focused, 3)
+        OBRGetDecodeLevel(level)
+        Assert.Equal(0, level)
     End Sub
 
     <Fact>
@@ -190,6 +227,19 @@ Public Class ScreenTests
         Settle()
         Assert.Equal("1", Run(Function() form.lblScanCount.Text))
         Assert.NotEqual("0" & Texts.String8, Run(Function() form.lblScanTime.Text))
+        Key(form, Trigger, up:=True)
+    End Sub
+
+    <Fact>
+    Public Sub ScanChallenge_AfterTenSeconds_StopsReading()
+        Dim main As frm00LaserScanMain = OpenMain()
+        Dim form As frm40LaserScanChallenge = Open(main.bc04ScanChallenge, Function() frmLaserScanChallenge)
+        Key(form, Trigger)
+        Threading.Thread.Sleep(10300)
+        WaitFor(Function() form.lblScanTime.Text = "10.000" & Texts.String8)
+        Present(DecodeNum(1), "late")
+        Settle()
+        Assert.Equal("0", Run(Function() form.lblScanCount.Text))
         Key(form, Trigger, up:=True)
     End Sub
 
