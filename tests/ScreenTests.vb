@@ -220,14 +220,22 @@ Public Class ScreenTests
     Public Sub ScanChallenge_WhileTheTriggerIsHeld_CountsReadsOfEnabledTypesOnly()
         Dim main As frm00LaserScanMain = OpenMain()
         Dim form As frm40LaserScanChallenge = Open(main.bc04ScanChallenge, Function() frmLaserScanChallenge)
-        Key(form, Trigger)
-        Present(DecodeNum(7), "not enabled")
-        Present(DecodeNum(6), "A123B")
-        WaitFor(Function() form.lblBarcode.Text = "A123B")
-        Settle()
-        Assert.Equal("1", Run(Function() form.lblScanCount.Text))
+        AssertCountsOnly(form, notEnabled:=7, enabled:=6)
         Assert.NotEqual("0" & Texts.String8, Run(Function() form.lblScanTime.Text))
-        Key(form, Trigger, up:=True)
+    End Sub
+
+    ''' <summary>
+    ''' Holds the trigger on Scan Challenge, presents a label of a type that is not enabled and then
+    ''' one of a type that is, and checks that just the second is read and counted.
+    ''' </summary>
+    Private Sub AssertCountsOnly(ByVal challenge As frm40LaserScanChallenge, ByVal notEnabled As Integer, ByVal enabled As Integer)
+        Key(challenge, Trigger)
+        Present(DecodeNum(notEnabled), "type " & notEnabled)
+        Present(DecodeNum(enabled), "type " & enabled)
+        WaitFor(Function() challenge.lblBarcode.Text = "type " & enabled)
+        Settle()
+        Assert.Equal("1", Run(Function() challenge.lblScanCount.Text))
+        Key(challenge, Trigger, up:=True)
     End Sub
 
     <Fact>
@@ -262,12 +270,7 @@ Public Class ScreenTests
         Run(Sub() form.ListView1.Items(8).Checked = True)
         Key(form, 1)
 
-        Key(challenge, Trigger)
-        Present(DecodeNum(1), "untick")
-        Present(DecodeNum(9), "C93")
-        WaitFor(Function() challenge.lblBarcode.Text = "C93")
-        Assert.Equal("1", Run(Function() challenge.lblScanCount.Text))
-        Key(challenge, Trigger, up:=True)
+        AssertCountsOnly(challenge, notEnabled:=1, enabled:=9)
     End Sub
 
     <Fact>
@@ -282,12 +285,7 @@ Public Class ScreenTests
         Assert.Contains(Texts.String10 & vbTab & Texts.String9, Log())
 
         ' 61 enables types 1 and 3 to 6, not type 2
-        Key(challenge, Trigger)
-        Present(DecodeNum(2), "type 2")
-        Present(DecodeNum(3), "type 3")
-        WaitFor(Function() challenge.lblBarcode.Text = "type 3")
-        Assert.Equal("1", Run(Function() challenge.lblScanCount.Text))
-        Key(challenge, Trigger, up:=True)
+        AssertCountsOnly(challenge, notEnabled:=2, enabled:=3)
     End Sub
 
     <Fact>
