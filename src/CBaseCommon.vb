@@ -242,8 +242,7 @@ Module CBaseCommon
                                  ByVal lpszJobName As String, _
                                  ByVal lpszMessage As String, _
                                  ByVal iValue As Integer) As Boolean
-        ' The native result is not passed back, so this function returns False.
-        Call CBasePrintMoLog(dwEventID, dwLogAttr, lpszSrc, lpszJobName, lpszMessage, iValue)
+        CBPrintMoLog = CBasePrintMoLog(dwEventID, dwLogAttr, lpszSrc, lpszJobName, lpszMessage, iValue)
     End Function
 
     Public Function CBGetAppVersion(ByRef lpszVersion As String) As Boolean

@@ -16,6 +16,10 @@ Public Class frm00LaserScanMain
     ''' that case.
     ''' </summary>
     Private m_bMouseEmulateEnabled As Boolean = False
+    ''' <summary>
+    ''' True once Load has captured the settings, so Closed writes back only what was captured.
+    ''' </summary>
+    Private m_bSettingsCaptured As Boolean = False
 
 #End Region
 
@@ -196,6 +200,7 @@ Public Class frm00LaserScanMain
 
         iRet = OBRGetGainControl(gGainMode)
         iRet = OBRGetDecodeLevel(gDecodeLevel)
+        m_bSettingsCaptured = True
 
 
         ' Focus and challenge are unavailable on a linear module. The key handler blocks keys 51
@@ -366,11 +371,13 @@ Public Class frm00LaserScanMain
         End If
 
         ' Restores the buzzer, vibrator, gain and decode level captured in Load.
-        SysSetBuzzerVolume(3, gVolume)
-        OBRSetVibrator(gVibrator)
+        If m_bSettingsCaptured Then
+            SysSetBuzzerVolume(3, gVolume)
+            OBRSetVibrator(gVibrator)
 
-        iRet = OBRSetGainControl(gGainMode)
-        iRet = OBRSetDecodeLevel(gDecodeLevel)
+            iRet = OBRSetGainControl(gGainMode)
+            iRet = OBRSetDecodeLevel(gDecodeLevel)
+        End If
 
         CBPrintMoLog(2, 73, "E", "[OBRDemo]", "Close button is clicked.", 0)
         Me.Close()

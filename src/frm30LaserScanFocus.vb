@@ -120,7 +120,7 @@ Public Class frm30LaserScanFocus
 
                 Dim bCodeName As String
                 bCodeName = "----------"
-                For i = 0 To 12
+                For i = 0 To 17
                     ' When no entry matches bcode, the dashes remain as the type name.
                     If (Common.DecodeNum(i) = bcode) Then
                         bCodeName = Common.DecodeName(i)

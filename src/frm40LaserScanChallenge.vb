@@ -107,8 +107,8 @@ Public Class frm40LaserScanChallenge
             lblBarcode.Text = ascii.GetString(buff, 0, by)
             Dim typeName As String
             typeName = "----------"
-            ' Checks entries 0 to 12 for one matching bufflen. If none matches, the dashes stay.
-            For i = 0 To 12
+            ' Checks entries 0 to 17 for one matching bufflen. If none matches, the dashes stay.
+            For i = 0 To 17
                 If (Common.DecodeNum(i) = bufflen) Then
                     typeName = Common.DecodeName(i)
                     Exit For

@@ -214,6 +214,9 @@ Public Class ScreenTests
         WaitFor(Function() form.tbBarcode.Text = "CODE39")
         Assert.Equal(DecodeName(5), Run(Function() form.lblType.Text))
         Assert.Equal("6", Run(Function() form.lblDigit.Text))
+        Present(DecodeNum(14), "C11")
+        WaitFor(Function() form.tbBarcode.Text = "C11")
+        Assert.Equal(DecodeName(14), Run(Function() form.lblType.Text))
     End Sub
 
     <Fact>
@@ -226,7 +229,7 @@ Public Class ScreenTests
 
     ''' <summary>
     ''' Holds the trigger on Scan Challenge, presents a label of a type that is not enabled and then
-    ''' one of a type that is, and checks that just the second is read and counted.
+    ''' one of a type that is, and checks that just the second is read, counted and named.
     ''' </summary>
     Private Sub AssertCountsOnly(ByVal challenge As frm40LaserScanChallenge, ByVal notEnabled As Integer, ByVal enabled As Integer)
         Key(challenge, Trigger)
@@ -235,6 +238,7 @@ Public Class ScreenTests
         WaitFor(Function() challenge.lblBarcode.Text = "type " & enabled)
         Settle()
         Assert.Equal("1", Run(Function() challenge.lblScanCount.Text))
+        Assert.Equal(DecodeName(enabled), Run(Function() challenge.lblType.Text))
         Key(challenge, Trigger, up:=True)
     End Sub
 
@@ -268,9 +272,11 @@ Public Class ScreenTests
         Assert.Equal({0, 1, 2, 3, 4, 5}, Run(Function() form.ListView1.CheckedIndices.Cast(Of Integer).ToList()))
         Key(form, 3)
         Run(Sub() form.ListView1.Items(8).Checked = True)
+        Run(Sub() form.ListView1.Items(14).Checked = True)
         Key(form, 1)
 
         AssertCountsOnly(challenge, notEnabled:=1, enabled:=9)
+        AssertCountsOnly(challenge, notEnabled:=2, enabled:=15)
     End Sub
 
     <Fact>
