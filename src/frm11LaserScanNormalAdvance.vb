@@ -1,6 +1,5 @@
 Imports Calib.OBReadLibNet
 Imports Calib.OBReadLibNet.Api
-Imports CBase
 
 Public Class frm11LaserScanNormalAdvance
     Dim m_PlatForm As Integer
