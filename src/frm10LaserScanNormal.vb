@@ -107,10 +107,10 @@ Public Class frm10LaserScanNormal
     End Sub
 
     Private Sub SetText()
-        Dim DecName(1024) As Byte
+        Dim buffer(1024) As Byte
         Dim BuffLen As Integer
-        Dim bCount As Integer
-        Dim barcode As Byte
+        Dim code As Integer
+        Dim status As Byte
         Dim digits As Byte
         Dim i As Integer
         Dim text As String
@@ -118,20 +118,20 @@ Public Class frm10LaserScanNormal
 
         ' HWND is zeroed on close, so a call that arrives late does nothing.
         If HWND <> IntPtr.Zero Then
-            iResult = Calib.OBReadLibNet.Api.OBRGetStatus(BuffLen, barcode)
+            iResult = Calib.OBReadLibNet.Api.OBRGetStatus(BuffLen, status)
 
             If BuffLen <> 0 Then
-                iResult = Calib.OBReadLibNet.Api.OBRGets(DecName, bCount, digits)
+                iResult = Calib.OBReadLibNet.Api.OBRGets(buffer, code, digits)
 
                 Dim valueAscii As System.Text.Encoding = System.Text.Encoding.GetEncoding("ascii")
                 ' digits is a Byte, so at most 255 bytes of the 1025-byte buffer are decoded.
-                tbBarcode.Text = valueAscii.GetString(DecName, 0, digits)
+                tbBarcode.Text = valueAscii.GetString(buffer, 0, digits)
 
                 text = "----------"
                 ' Searches indices 0 to 17, so DecodeNum and DecodeName need at least 18 entries;
                 ' the dashes stay when no code matches.
                 For i = 0 To 17
-                    If DecodeNum(i) = bCount Then
+                    If DecodeNum(i) = code Then
                         text = DecodeName(i)
                         Exit For
                     End If

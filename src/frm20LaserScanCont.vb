@@ -103,28 +103,28 @@ Public Class frm20LaserScanCont
         Dim lStatus As Integer
         Dim lTriggerStatus As Byte
         Dim buffer(1024) As Byte
-        Dim lBuffLength As Integer
+        Dim lDataType As Integer
         lResult = OBRGetStatus(lStatus, lTriggerStatus)
-        Dim lDataType As Byte
+        Dim lBuffLength As Byte
         ' Counts every scanning event, with or without data; with scan_max 4, the fourth event
         ' stops scanning even if the trigger is still held.
         scan_count += 1
 
         If lStatus <> 0 Then
-            lResult = OBRGets(buffer, lBuffLength, lDataType)
+            lResult = OBRGets(buffer, lDataType, lBuffLength)
             Dim ascii As Encoding = Encoding.GetEncoding("ascii")
 
             Select Case scan_count
                 Case 1
-                    Me.lblBarcode1.Text = ascii.GetString(buffer, 0, lDataType)
+                    Me.lblBarcode1.Text = ascii.GetString(buffer, 0, lBuffLength)
                 Case 2
-                    Me.lblBarcode2.Text = ascii.GetString(buffer, 0, lDataType)
+                    Me.lblBarcode2.Text = ascii.GetString(buffer, 0, lBuffLength)
                 Case 3
-                    Me.lblBarcode3.Text = ascii.GetString(buffer, 0, lDataType)
+                    Me.lblBarcode3.Text = ascii.GetString(buffer, 0, lBuffLength)
                 Case 4
-                    Me.lblBarcode4.Text = ascii.GetString(buffer, 0, lDataType)
+                    Me.lblBarcode4.Text = ascii.GetString(buffer, 0, lBuffLength)
                 Case 5
-                    Me.lblBarcode5.Text = ascii.GetString(buffer, 0, lDataType)
+                    Me.lblBarcode5.Text = ascii.GetString(buffer, 0, lBuffLength)
                 Case Else
             End Select
         End If

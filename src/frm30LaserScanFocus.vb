@@ -100,7 +100,7 @@ Public Class frm30LaserScanFocus
         Dim bcode As Integer
         Dim bstatus As Byte
         Dim blen As Integer
-        Dim btype As Byte
+        Dim bdigits As Byte
         Dim iRet As Integer
 
         Dim i As Integer
@@ -108,13 +108,13 @@ Public Class frm30LaserScanFocus
         If (HWND <> IntPtr.Zero) Then
             iRet = OBReadLibNet.Api.OBRGetStatus(blen, bstatus)
             If (blen <> 0) Then
-                iRet = OBReadLibNet.Api.OBRGets(bret, bcode, btype)
+                iRet = OBReadLibNet.Api.OBRGets(bret, bcode, bdigits)
 
                 Dim encoding As Encoding = Encoding.GetEncoding("ascii")
                 Dim s As String
-                ' The byte returned as btype is used as the character count, so at most 255
+                ' The byte returned as bdigits is the character count, so at most 255
                 ' characters are shown; ASCII decoding turns bytes above 127 into '?'.
-                s = encoding.GetString(bret, 0, btype)
+                s = encoding.GetString(bret, 0, bdigits)
 
                 Me.tbBarcode.Text = s
 
@@ -128,7 +128,7 @@ Public Class frm30LaserScanFocus
                     End If
                 Next i
                 Me.lblType.Text = bCodeName
-                Me.lblDigit.Text = btype.ToString()
+                Me.lblDigit.Text = bdigits.ToString()
             End If
             ' The buffer is cleared after every event, even when the status reported no data.
             OBReadLibNet.Api.OBRClearBuff()

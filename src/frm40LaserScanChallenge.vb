@@ -88,10 +88,10 @@ Public Class frm40LaserScanChallenge
     End Sub
 
     Private Sub SetText()
-        Dim i As Integer, status, bufflen As Integer, datasource As Byte
+        Dim i As Integer, status, code As Integer, datasource As Byte
         Dim buff As Byte() = New Byte(1024) {}
         Dim iiResult As Integer
-        Dim by As Byte
+        Dim digits As Byte
 
         ' HWND is cleared on close, so a call that arrives after closing does nothing.
         If HWND = IntPtr.Zero Then
@@ -100,22 +100,22 @@ Public Class frm40LaserScanChallenge
 
         iiResult = Api.OBRGetStatus(status, datasource)
         If status <> 0 Then
-            iiResult = Api.OBRGets(buff, bufflen, by)
+            iiResult = Api.OBRGets(buff, code, digits)
             Dim ascii As Encoding = System.Text.Encoding.GetEncoding("ascii")
-            ' The text is read from the first by bytes of buff, and the same count is shown as the
-            ' length.
-            lblBarcode.Text = ascii.GetString(buff, 0, by)
+            ' The text is read from the first digits bytes of buff, and the same count is shown as
+            ' the length.
+            lblBarcode.Text = ascii.GetString(buff, 0, digits)
             Dim typeName As String
             typeName = "----------"
-            ' Checks entries 0 to 17 for one matching bufflen. If none matches, the dashes stay.
+            ' Checks entries 0 to 17 for one matching code. If none matches, the dashes stay.
             For i = 0 To 17
-                If (Common.DecodeNum(i) = bufflen) Then
+                If (Common.DecodeNum(i) = code) Then
                     typeName = Common.DecodeName(i)
                     Exit For
                 End If
             Next
             lblType.Text = typeName
-            lblDigit.Text = by.ToString
+            lblDigit.Text = digits.ToString
             scan_count = scan_count + 1
             lblScanCount.Text = scan_count.ToString
         End If
