@@ -9,7 +9,7 @@ Public Class frm10LaserScanNormal
 
     Public Delegate Sub SetLabelText()
 
-    Private Sub Form11_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frm10LaserScanNormal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         CBaseCommon.CBSetBaseFont(7, "Tahoma")
         CBaseCommon.CBRecalcLayout(Me)
         CBaseCommon.CBSetCtrlFontSize(Label9, 10)
@@ -160,7 +160,7 @@ Public Class frm10LaserScanNormal
     End Sub
 
 
-    Private Sub Form11_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frm10LaserScanNormal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
         ' The wait is terminated before the abort so the worker is not left blocked in
         ' SysWaitForEvent.
@@ -188,7 +188,7 @@ Public Class frm10LaserScanNormal
         Me.Close()
     End Sub
 
-    Private Sub Form11_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, tbBarcode.KeyDown, rbScanWidth1.KeyDown, rbScanWidth2.KeyDown, rbScanMethod2.KeyDown, rbScanMethod1.KeyDown, btnF3.KeyDown, btnF4.KeyDown, btnF2.KeyDown, btnF1.KeyDown
+    Private Sub frm10LaserScanNormal_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, tbBarcode.KeyDown, rbScanWidth1.KeyDown, rbScanWidth2.KeyDown, rbScanMethod2.KeyDown, rbScanMethod1.KeyDown, btnF3.KeyDown, btnF4.KeyDown, btnF2.KeyDown, btnF1.KeyDown
         ' Keys 1 to 4 match buttons F1 to F4; the handler is attached to every control so the keys
         ' work whichever has focus.
         If e.KeyValue = 1 Then

@@ -22,7 +22,7 @@ Public Class frm20LaserScanCont
         Me.Close()
     End Sub
 
-    Private Sub Form12_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frm20LaserScanCont_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         'Set BaseFont
         Dim lResult As Integer
         CBaseCommon.CBSetBaseFont(7, "Tahoma")
@@ -146,7 +146,7 @@ Public Class frm20LaserScanCont
         End While
     End Sub
 
-    Private Sub Form12_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, btnF1.KeyDown, btnF2.KeyDown, btnF3.KeyDown, btnF4.KeyDown, NumericUpDown1.KeyDown
+    Private Sub frm20LaserScanCont_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, btnF1.KeyDown, btnF2.KeyDown, btnF3.KeyDown, btnF4.KeyDown, NumericUpDown1.KeyDown
         If e.KeyCode = Keys.F20 Or e.KeyCode = Keys.F21 Or _
            e.KeyCode = Keys.F24 Or e.KeyCode = 234 Or _
            e.KeyCode = 230 Or e.KeyCode = 233 Then
@@ -172,7 +172,7 @@ Public Class frm20LaserScanCont
 
     End Sub
 
-    Private Sub Form12_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp, btnF1.KeyUp, btnF2.KeyUp, btnF3.KeyUp, btnF4.KeyUp, NumericUpDown1.KeyUp
+    Private Sub frm20LaserScanCont_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp, btnF1.KeyUp, btnF2.KeyUp, btnF3.KeyUp, btnF4.KeyUp, NumericUpDown1.KeyUp
         ' This key list must match the one in KeyDown, or scanning could start without ever
         ' stopping.
         If e.KeyCode = Keys.F20 Or e.KeyCode = Keys.F21 Or _
@@ -190,7 +190,7 @@ Public Class frm20LaserScanCont
         scan_max = Convert.ToInt32(Me.NumericUpDown1.Value)
     End Sub
 
-    Private Sub Form12_Closed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Closed
+    Private Sub frm20LaserScanCont_Closed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Closed
         OBRClose()
         SysTerminateWaitEvent()
         ' Cleared before the labels so that a late SetText call returns early.

@@ -17,7 +17,7 @@ Public Class frm30LaserScanFocus
         Me.Close()
     End Sub
 
-    Private Sub Form13_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm30LaserScanFocus_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CBaseCommon.CBSetBaseFont(7, "Tahoma")
         CBaseCommon.CBRecalcLayout(Me)
         CBaseCommon.CBSetCtrlFontSize(Me.Label9, 10)
@@ -144,7 +144,7 @@ Public Class frm30LaserScanFocus
         End While
     End Sub
 
-    Private Sub Form13_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frm30LaserScanFocus_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         OBReadLibNet.Api.OBRClose()
         SystemLibNet.Api.SysTerminateWaitEvent()
         ' SetText reads nothing once HWND is zero, so a scan event handled after closing leaves
@@ -171,7 +171,7 @@ Public Class frm30LaserScanFocus
     ''' The same handler is wired to the form and each control, so the keys work whichever control
     ''' has focus.
     ''' </summary>
-    Private Sub Form13_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown, btnF1.KeyDown, btnF3.KeyDown, btnF4.KeyDown, tbBarcode.KeyDown, rbFocus1.KeyDown, rbFocus2.KeyDown, btnF2.KeyDown
+    Private Sub frm30LaserScanFocus_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown, btnF1.KeyDown, btnF3.KeyDown, btnF4.KeyDown, tbBarcode.KeyDown, rbFocus1.KeyDown, rbFocus2.KeyDown, btnF2.KeyDown
 
         If (e.KeyValue = 1) Then
             Me.Close()

@@ -20,7 +20,7 @@ Public Class frm40LaserScanChallenge
 
     Public Delegate Sub SetLabelText()
 
-    Private Sub Form14_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm40LaserScanChallenge_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         CBaseCommon.CBSetBaseFont(7, "Tahoma")
         CBaseCommon.CBRecalcLayout(Me)
@@ -58,7 +58,7 @@ Public Class frm40LaserScanChallenge
 
         iResult = Api.OBRSetFocus(0)
 
-        ' Saves the current vibrator setting so Form14_Closed can restore it.
+        ' Saves the current vibrator setting so frm40LaserScanChallenge_Closed can restore it.
         Api.OBRGetVibrator(iiVibrator)
         iResult = Api.OBRSetVibrator(0)
         iResult = Api.OBROpen(HWND, 0)
@@ -126,7 +126,8 @@ Public Class frm40LaserScanChallenge
     Private Sub start()
         '===Wait for Laser Event===
         While True
-            ' Blocks with no timeout. Form14_Closed ends the wait with SysTerminateWaitEvent.
+            ' Blocks with no timeout. frm40LaserScanChallenge_Closed ends the wait with
+            ' SysTerminateWaitEvent.
             Calib.SystemLibNet.Api.SysWaitForEvent(IntPtr.Zero, "OBRScanningEvent", -1)
             ' SetText updates labels, so it must run on the UI thread.
             Invoke(New SetLabelText(AddressOf SetText))
@@ -134,7 +135,7 @@ Public Class frm40LaserScanChallenge
     End Sub
 
 
-    Private Sub Form14_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frm40LaserScanChallenge_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dim iiResult As Integer
         Common.OBRSetReadTwiceMode(0)
         iiResult = Api.OBRClose()
@@ -196,16 +197,16 @@ Public Class frm40LaserScanChallenge
         End If
     End Sub
 
-    Private Sub btnF2_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF2.Click
+    Private Sub btnF2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF2.Click
         Common.frmLaserScanSelectType = New frm41LaserScanSelectType
         Common.frmLaserScanSelectType.Show()
     End Sub
 
-    Private Sub btnF1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF1.Click
+    Private Sub btnF1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF1.Click
         Me.Close()
     End Sub
 
-    Private Sub Timer1_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim iiResult As Integer
         t2 = Environment.TickCount
         t3 = t2 - t1
@@ -229,7 +230,7 @@ Public Class frm40LaserScanChallenge
 
     Private Sub frm40LaserScanChallenge_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         If m_PlatForm = Gateway.PlatForm.Platform_HT330_CE Then
-            ' Paired with gsRestoreScreen in Form14_Closed.
+            ' Paired with gsRestoreScreen in frm40LaserScanChallenge_Closed.
             Common.gsFullScreen(Me.Handle)
         End If
 

@@ -14,7 +14,7 @@ Public Class frm41LaserScanSelectType
         Me.Close()
     End Sub
 
-    Private Sub Form15_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm41LaserScanSelectType_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         CBaseCommon.CBSetBaseFont(7, "Tahoma")
         CBaseCommon.CBRecalcLayout(Me)
@@ -76,7 +76,7 @@ Public Class frm41LaserScanSelectType
         End If
     End Sub
 
-    Private Sub Form15_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frm41LaserScanSelectType_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dim bar_index As Integer
         Dim result As Integer
         Dim barcode_selected As Integer = 0
