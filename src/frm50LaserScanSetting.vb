@@ -11,7 +11,6 @@ Public Class frm50LaserScanSetting
         Me.Top = 0
         Me.Left = 0
         m_PlatForm = CBGetPlatform()
-        Dim sDialBeepCheck As Integer
         Select Case m_PlatForm
             ' Platform 1 keeps the designed size. Platform 0 fills the screen and moves the
             ' function buttons to the bottom edge.
@@ -35,7 +34,6 @@ Public Class frm50LaserScanSetting
             Case Is = 1 'Soft
                 rbScanVolume_Soft.Checked = True
         End Select
-        OBRGetVibrator(sDialBeepCheck)
         Select Case iVibrator
             Case Is = 0
                 rbVibration_Disable.Checked = True
@@ -126,10 +124,10 @@ Public Class frm50LaserScanSetting
     End Sub
 
     Private Sub ChangeVibration()
-        Dim sDialBeepCheck As Integer
-        OBRGetVibrator(sDialBeepCheck)
+        Dim iVibratorState As Integer
+        OBRGetVibrator(iVibratorState)
         ' Toggles from the device state; a value other than 0 or 1 changes nothing.
-        Select Case sDialBeepCheck
+        Select Case iVibratorState
             Case Is = 0 'Disabled
                 OBRSetVibrator(1)
                 rbVibration_Enable.Checked = True
