@@ -148,7 +148,7 @@ Public Class frm00LaserScanMain
         Me.Left = 0
 
         '' Read Platform
-        m_PlatForm = CInt(CBGetPlatform())
+        m_PlatForm = CBGetPlatform()
 
         ''// PDA2
         If (m_PlatForm = 1) Then

@@ -254,15 +254,12 @@ Public Class frm10LaserScanNormal
 
     Private Sub ChangeScanMethod()
         Calib.OBReadLibNet.Api.OBRClose()
-        Dim type As Integer
         Dim scan_type As Byte
         ' Only 0 and 1 are toggled; any other type leaves the setting alone but the reader is
         ' still reopened.
-        scan_type = CType(type, Byte)
         Calib.OBReadLibNet.Api.OBRGetScanningType(scan_type)
-        type = scan_type
 
-        Select Case (type)
+        Select Case (scan_type)
             Case 0
                 iRet = Calib.OBReadLibNet.Api.OBRSetScanningType(1)
                 ' Setting Checked raises the CheckedChanged handlers, which close, set and reopen

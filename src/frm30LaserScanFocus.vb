@@ -26,7 +26,7 @@ Public Class frm30LaserScanFocus
         Me.Top = 0
         Me.Left = 0
 
-        m_PlatForm = CInt(CBaseCommon.CBGetPlatform())
+        m_PlatForm = CBaseCommon.CBGetPlatform()
 
         If (m_PlatForm <> 1) Then
             If (m_PlatForm = 0) Then
@@ -93,9 +93,7 @@ Public Class frm30LaserScanFocus
     Delegate Sub SetLabelText()
 
     Private Sub SetText()
-        Dim bret As Byte()
-        ' ReDim with upper bound 1024 gives 1025 elements.
-        ReDim bret(1024)
+        Dim bret(1024) As Byte
 
         Dim bcode As Integer
         Dim bstatus As Byte
@@ -111,12 +109,9 @@ Public Class frm30LaserScanFocus
                 iRet = OBReadLibNet.Api.OBRGets(bret, bcode, bdigits)
 
                 Dim encoding As Encoding = Encoding.GetEncoding("ascii")
-                Dim s As String
                 ' The byte returned as bdigits is the character count, so at most 255
                 ' characters are shown; ASCII decoding turns bytes above 127 into '?'.
-                s = encoding.GetString(bret, 0, bdigits)
-
-                Me.tbBarcode.Text = s
+                Me.tbBarcode.Text = encoding.GetString(bret, 0, bdigits)
 
                 Dim bCodeName As String
                 bCodeName = "----------"

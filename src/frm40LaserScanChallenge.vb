@@ -162,7 +162,7 @@ Public Class frm40LaserScanChallenge
         Dim iResult As Integer
 
         ' This key list must match the one in Trigger_Up.
-        If e.KeyCode = Keys.F20 Or e.KeyCode = Keys.F21 Or e.KeyCode = Keys.F24 Or e.KeyCode = CType(234, Keys) Or e.KeyCode = CType(230, Keys) Or e.KeyCode = CType(233, Keys) Then
+        If e.KeyCode = Keys.F20 Or e.KeyCode = Keys.F21 Or e.KeyCode = Keys.F24 Or e.KeyCode = 234 Or e.KeyCode = 230 Or e.KeyCode = 233 Then
             Timer1.Enabled = True
             Timer1.Interval = 100
             scan_count = 0
@@ -190,7 +190,7 @@ Public Class frm40LaserScanChallenge
     Private Sub Trigger_Up(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp, btnF3.KeyUp, btnF2.KeyUp, btnF1.KeyUp, btnF4.KeyUp
         Dim iResult As Integer
 
-        If e.KeyCode = Keys.F20 Or e.KeyCode = Keys.F21 Or e.KeyCode = Keys.F24 Or e.KeyCode = CType(234, Keys) Or e.KeyCode = CType(230, Keys) Or e.KeyCode = CType(233, Keys) Then
+        If e.KeyCode = Keys.F20 Or e.KeyCode = Keys.F21 Or e.KeyCode = Keys.F24 Or e.KeyCode = 234 Or e.KeyCode = 230 Or e.KeyCode = 233 Then
             Timer1.Enabled = False
             t2 = Environment.TickCount
             iResult = Api.OBRStopScanning()
