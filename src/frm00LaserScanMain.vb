@@ -38,7 +38,7 @@ Public Class frm00LaserScanMain
     End Sub
 
     Private Sub frm00LaserScanMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        CBPrintMoLog(1, 73, "S", "[OBRDemo]", "", 0)
+        CBPrintMoLog(MOLOG_EVENT_START, MOLOG_ATTR_INFO, MOLOG_EXEC_START, "[OBRDemo]", "", 0)
 
         Dim iOpenRet As Integer
         Dim sAppVersion As String = ""
@@ -60,7 +60,7 @@ Public Class frm00LaserScanMain
         If Screen.PrimaryScreen.Bounds.Width > Screen.PrimaryScreen.Bounds.Height Then
             ' Only width greater than height is rejected, so a square screen passes.
             CBMessageBox(Me.Handle, "This program does not support Landscape mode. Program will be terminated.", "Error", MessageBoxButtons.OK, MessageBoxIcon.None)
-            CBPrintMoLog(4, 69, "E", "[OBRDemo]", "This program does not support Landscape mode. Program will be terminated.", 0)
+            CBPrintMoLog(MOLOG_EVENT_ABORT, MOLOG_ATTR_ERROR, MOLOG_EXEC_ERROR, "[OBRDemo]", "This program does not support Landscape mode. Program will be terminated.", 0)
             ShowTaskbar()
             Me.Close()
             Return
@@ -93,7 +93,7 @@ Public Class frm00LaserScanMain
         ' Check Module
         If Not bLaser And Not bLinear Then
             CBMessageBox(Me.Handle, My.Resources.String11, My.Resources.String10, MessageBoxButtons.OK, MessageBoxIcon.None)
-            CBPrintMoLog(4, 69, "E", "[OBRDemo]", My.Resources.String11, 0)
+            CBPrintMoLog(MOLOG_EVENT_ABORT, MOLOG_ATTR_ERROR, MOLOG_EXEC_ERROR, "[OBRDemo]", My.Resources.String11, 0)
             ShowTaskbar()
             Me.Close()
             Return
@@ -117,7 +117,7 @@ Public Class frm00LaserScanMain
                 End If
 
                 CBMessageBox(Me.Handle, errMsg, My.Resources.String2, MessageBoxButtons.OK, MessageBoxIcon.None)
-                CBPrintMoLog(4, 69, "E", "[OBRDemo]", errMsg, 0)
+                CBPrintMoLog(MOLOG_EVENT_ABORT, MOLOG_ATTR_ERROR, MOLOG_EXEC_ERROR, "[OBRDemo]", errMsg, 0)
                 ' Show Taskbar
                 ShowTaskbar()
                 ' Close the imager driver
@@ -132,7 +132,7 @@ Public Class frm00LaserScanMain
             OBRClose()
 
         Catch ex As Exception
-            CBPrintMoLog(4, 69, "E", "[OBRDemo]", ex.ToString(), 0)
+            CBPrintMoLog(MOLOG_EVENT_ABORT, MOLOG_ATTR_ERROR, MOLOG_EXEC_ERROR, "[OBRDemo]", ex.ToString(), 0)
             ' Show Taskbar
             ShowTaskbar()
             ' Close the imager driver
@@ -203,8 +203,8 @@ Public Class frm00LaserScanMain
         m_bSettingsCaptured = True
 
 
-        ' Focus and challenge are unavailable on a linear module. The key handler blocks keys 51
-        ' and 52 in the same case.
+        ' Focus and challenge are unavailable on a linear module. The key handler blocks keys 3
+        ' and 4 in the same case.
         If bLinear Then
             Me.bc03ScanFocus.Enabled = False
             Me.bc04ScanChallenge.Enabled = False
@@ -301,8 +301,7 @@ Public Class frm00LaserScanMain
 #Region " Key Events"
 
     ''' <summary>
-    ''' Also attached to every button, so the number keys work whichever button has focus. 49 to 53
-    ''' are the key codes for 1 to 5.
+    ''' Also attached to every button, so the number keys work whichever button has focus.
     ''' </summary>
     Private Sub frm00LaserScanMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, bc05ScanSetting.KeyDown, btnF1.KeyDown, bc04ScanChallenge.KeyDown, bc03ScanFocus.KeyDown, bc02ScanBarcodeCont.KeyDown, bc01ScanBarcode.KeyDown
         ' Closes the form the same way as btnF1. The checks below still run but cannot match this
@@ -311,27 +310,27 @@ Public Class frm00LaserScanMain
             Me.Close()
         End If
 
-        If (e.KeyValue = 49) Then
+        If (e.KeyValue = Keys.D1) Then
             enter_return()
 
             frmLaserScanNormal = New frm10LaserScanNormal
             frmLaserScanNormal.Show()
-        ElseIf (e.KeyValue = 50) Then
+        ElseIf (e.KeyValue = Keys.D2) Then
             enter_return()
 
             frmLaserScanCont = New frm20LaserScanCont
             frmLaserScanCont.Show()
-        ElseIf ((e.KeyValue = 51) And Not bLinear) Then
+        ElseIf ((e.KeyValue = Keys.D3) And Not bLinear) Then
             enter_return()
 
             frmLaserScanFocus = New frm30LaserScanFocus
             frmLaserScanFocus.Show()
-        ElseIf ((e.KeyValue = 52) And Not bLinear) Then
+        ElseIf ((e.KeyValue = Keys.D4) And Not bLinear) Then
             enter_return()
 
             frmLaserScanChallenge = New frm40LaserScanChallenge
             frmLaserScanChallenge.Show()
-        ElseIf (e.KeyValue = 53) Then
+        ElseIf (e.KeyValue = Keys.D5) Then
             enter_return()
             iVolume = SysGetBuzzerVolume(3)
             OBRGetVibrator(iVibrator)
@@ -379,7 +378,7 @@ Public Class frm00LaserScanMain
             iRet = OBRSetDecodeLevel(gDecodeLevel)
         End If
 
-        CBPrintMoLog(2, 73, "E", "[OBRDemo]", "Close button is clicked.", 0)
+        CBPrintMoLog(MOLOG_EVENT_END, MOLOG_ATTR_INFO, MOLOG_EXEC_END, "[OBRDemo]", "Close button is clicked.", 0)
         Me.Close()
 
     End Sub

@@ -33,7 +33,7 @@ Public Class frm20LaserScanCont
         CBaseCommon.CBSetCtrlFontSize(Label9, 10)
         CBaseCommon.CBSetCtrlFontSize(Me.NumericUpDown1, 10)
 
-        Common.ImmSetOpenStatus(0, False)
+        Common.ImmSetOpenStatus(IntPtr.Zero, False)
 
         Me.Top = 0
         Me.Left = 0
