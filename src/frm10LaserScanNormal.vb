@@ -23,8 +23,8 @@ Public Class frm10LaserScanNormal
         ' Platform 1 keeps the designed size; platform 0 fills the screen and moves the buttons to
         ' the bottom edge.
         Select Case (m_PlatForm)
-            Case &H1
-            Case &H0
+            Case 1
+            Case 0
                 Me.Size = New Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
                 btnF1.Top = Me.Height - btnF1.Height
                 btnF2.Top = btnF1.Top
@@ -175,8 +175,8 @@ Public Class frm10LaserScanNormal
             thread.Abort()
         End If
         Select Case (m_PlatForm)
-            Case &H1
-            Case &H0
+            Case 1
+            Case 0
                 'Restore screen
                 gsRestoreScreen(Me.Handle)
         End Select
@@ -295,8 +295,8 @@ Public Class frm10LaserScanNormal
 
     Private Sub frm10LaserScanNormal_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Select Case (m_PlatForm)
-            Case &H1
-            Case &H0
+            Case 1
+            Case 0
                 'Full screen
                 gsFullScreen(Me.Handle)
         End Select

@@ -38,10 +38,9 @@ Public Class frm20LaserScanCont
         Me.Top = 0
         Me.Left = 0
         m_PlatForm = CBaseCommon.CBGetPlatform()
-        ' This is true only when m_PlatForm is 0, the same case that goes full screen on Activated
-        ' and restores the screen on close.
-        If m_PlatForm <> 1 AndAlso _
-           m_PlatForm = 0 Then
+        ' Platform 0 fills the screen, the same case that goes full screen on Activated and
+        ' restores the screen on close.
+        If m_PlatForm = 0 Then
             Me.Size = New Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
             btnF1.Top = Me.Height - btnF1.Height
             btnF2.Top = btnF1.Top
@@ -204,8 +203,7 @@ Public Class frm20LaserScanCont
             scanThread.Abort()
         End If
 
-        If m_PlatForm <> 1 AndAlso _
-           m_PlatForm = 0 Then
+        If m_PlatForm = 0 Then
             Common.gsRestoreScreen(Me.Handle)
         End If
 

@@ -28,16 +28,14 @@ Public Class frm30LaserScanFocus
 
         m_PlatForm = CBaseCommon.CBGetPlatform()
 
-        If (m_PlatForm <> 1) Then
-            If (m_PlatForm = 0) Then
-                Me.Size = New Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
+        If (m_PlatForm = 0) Then
+            Me.Size = New Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
 
-                ' The buttons are pinned to the bottom edge after the form is sized to the screen.
-                btnF1.Top = Me.Height - btnF1.Height
-                btnF2.Top = btnF1.Top
-                btnF3.Top = btnF1.Top
-                btnF4.Top = btnF1.Top
-            End If
+            ' The buttons are pinned to the bottom edge after the form is sized to the screen.
+            btnF1.Top = Me.Height - btnF1.Height
+            btnF2.Top = btnF1.Top
+            btnF3.Top = btnF1.Top
+            btnF4.Top = btnF1.Top
         End If
 
         Me.tbBarcode.Text = ""
@@ -155,10 +153,8 @@ Public Class frm30LaserScanFocus
             thread.Abort()
         End If
 
-        If (m_PlatForm <> 1) Then
-            If (m_PlatForm = 0) Then
-                Common.gsRestoreScreen(Me.Handle)
-            End If
+        If (m_PlatForm = 0) Then
+            Common.gsRestoreScreen(Me.Handle)
         End If
     End Sub
 
