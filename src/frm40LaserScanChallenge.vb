@@ -238,10 +238,6 @@ Public Class frm40LaserScanChallenge
         Common.FunctionKeySet()
     End Sub
 
-    Private Sub lblType_ParentChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblType.ParentChanged
-
-    End Sub
-
     Private Sub frm40LaserScanChallenge_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         Common.FunctionKeyReset()
     End Sub
